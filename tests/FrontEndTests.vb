@@ -20,12 +20,11 @@ Public Class FrontEndTests
     End Sub
 
     ' Opens the main window as the program's start does.
-    Private Function Open(ByVal mainType As Type) As Form
+    Private Sub Open(ByVal mainType As Type)
         _form = CType(Activator.CreateInstance(mainType), Form)
         _form.Show()
         PageProbe.Attach(Find("wbr_Search"))
-        Return _form
-    End Function
+    End Sub
 
     Private Function Find(ByVal name As String) As Object
         Return _form.Controls.Find(name, True)(0)
