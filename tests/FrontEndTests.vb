@@ -51,9 +51,12 @@ Public Class FrontEndTests
         Return shown
     End Function
 
-    Private Sub Navigate(ByVal address As Uri)
-        GetType(WebBrowser).GetMethod("OnNavigating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Find("wbr_Search"), New Object() {New WebBrowserNavigatingEventArgs(address, "")})
-    End Sub
+    ' Raises the browser's Navigating event for the address; returns whether the handler cancelled it.
+    Private Function Navigate(ByVal address As Uri) As Boolean
+        Dim args As New WebBrowserNavigatingEventArgs(address, "")
+        GetType(WebBrowser).GetMethod("OnNavigating", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(Find("wbr_Search"), New Object() {args})
+        Return args.Cancel
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If _form IsNot Nothing Then _form.Dispose()
@@ -97,11 +100,11 @@ Public Class FrontEndTests
         Assert.Contains("pears.html", Find("wbr_Search").DocumentText)
     End Sub
 
-    <Fact>
-    Public Sub Search_EscapesWordsWithSpaceAndAmpersand_CGIFrontEnd()
-        Open(GetType(CGIFrontEnd.Main))
+    <Theory, MemberData(NameOf(Programs))>
+    Public Sub Search_EscapesWordsWithSpaceAndAmpersand(ByVal mainType As Type, ByVal searchButton As String)
+        Open(mainType)
         Find("txt_SeachWords").Text = "apple & pear"
-        Find("btn_Search").PerformClick()
+        Find(searchButton).PerformClick()
         Assert.Contains("Search results for: <b>apple &amp; pear</b>", Find("wbr_Search").DocumentText)
     End Sub
 
@@ -138,14 +141,15 @@ Public Class FrontEndTests
         Find(searchButton).PerformClick()
         Dim link As String = Regex.Match(Find("wbr_Search").DocumentText, "href=""(search\.cgi\?[^""]*zoom_page=2[^""]*)""").Groups(1).Value
 
-        ' The page is shown as about:blank, which the relative link is resolved against.
-        Navigate(New Uri(New Uri("about:blank"), link))
+        ' The page is shown as about:blank, which the relative link is resolved against. The browser
+        ' follows neither that link nor another one itself, but it does load about:blank.
+        Assert.True(Navigate(New Uri(New Uri("about:blank"), link)))
         Dim secondPage As String = Find("wbr_Search").DocumentText
         Assert.Contains("roses.html", secondPage)
         Assert.DoesNotContain("apples.html", secondPage)
 
-        Navigate(New Uri("about:blank"))
-        Navigate(New Uri(Regex.Match(secondPage, "href=""(file:[^""]*)""").Groups(1).Value))
+        Assert.False(Navigate(New Uri("about:blank")))
+        Assert.True(Navigate(New Uri(Regex.Match(secondPage, "href=""(file:[^""]*)""").Groups(1).Value)))
         Assert.Equal(secondPage, Find("wbr_Search").DocumentText)
     End Sub
 

@@ -31,7 +31,7 @@ Public Class Main
         Dim paramStr As String
 
         ' Search query 
-        paramStr = "zoom_query=" + txt_SeachWords.Text
+        paramStr = "zoom_query=" + Uri.EscapeDataString(txt_SeachWords.Text)
 
         ' Results per page
         paramStr = paramStr + "&zoom_per_page=" + CStr(CInt(cmb_NumberOfResults.Text))
@@ -108,6 +108,7 @@ Public Class Main
                 queryString = queryString.Remove(0, 1)
             End If
 
+            e.Cancel = True
             wbr_Search.DocumentText = get_SearchResponse(queryString)
         Else
 
@@ -115,6 +116,7 @@ Public Class Main
             ' every shown result would also open a window.
             If e.Url.AbsoluteUri <> "about:blank" Then
                 wbr_Search.Navigate(e.Url.AbsoluteUri, True)
+                e.Cancel = True
             End If
 
         End If

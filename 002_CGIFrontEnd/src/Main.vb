@@ -113,10 +113,14 @@ Public Class Main
 
             ' Setting DocumentText itself navigates to about:blank, which is why that address is
             ' not sent to Navigate.
+            e.Cancel = True
             wbr_Search.DocumentText = get_SearchResponse(strQuery)
         Else
             'this is external link...just navigate it
-            If e.Url.AbsoluteUri <> "about:blank" Then wbr_Search.Navigate(e.Url.AbsoluteUri, True)
+            If e.Url.AbsoluteUri <> "about:blank" Then
+                wbr_Search.Navigate(e.Url.AbsoluteUri, True)
+                e.Cancel = True
+            End If
         End If
     End Sub
 
