@@ -22,7 +22,7 @@ Public Class Main
             Exit Sub
         End If
 
-        If Not IsNumeric(cmb_NumberOfResults.Text) Then
+        If Not IsNumeric(cmb_NumberOfResults.Text) OrElse Math.Abs(CDbl(cmb_NumberOfResults.Text)) > Integer.MaxValue Then
             MessageBox.Show("Number of results must be a numeric value.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Warning)
             Exit Sub
         End If
@@ -75,6 +75,7 @@ Public Class Main
             ' pipe, which would hang both processes.
             zoomCGIOutput = zoomCGIProcess.StandardOutput.ReadToEnd()
             zoomCGIProcess.WaitForExit()
+            zoomCGIProcess.Dispose()
 
             ' Return the results
             Return zoomCGIOutput

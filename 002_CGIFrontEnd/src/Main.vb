@@ -33,7 +33,7 @@ Public Class Main
             Exit Sub
         End If
 
-        If Not IsNumeric(cmb_NumberOfResults.Text) Then
+        If Not IsNumeric(cmb_NumberOfResults.Text) OrElse Math.Abs(CDbl(cmb_NumberOfResults.Text)) > Integer.MaxValue Then
             MessageBox.Show("Number of results must be a numeric value.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
             Exit Sub
         End If
@@ -86,6 +86,7 @@ Public Class Main
             ' Read all output before waiting for exit. If we waited first and the engine filled
             ' the output pipe, both processes would block forever.
             p.WaitForExit()
+            p.Dispose()
             get_SearchResponse = tmp
         Catch ex As Exception
             ' Any failure, such as a missing search.cgi, shows this HTML in the browser instead of

@@ -42,7 +42,7 @@ Module SearchCgi
                 Next
 
                 ' Links to the other result pages, which the front end runs again through search.cgi
-                Dim pageCount As Integer = (results.Count + perPage - 1) \ perPage
+                Dim pageCount As Integer = (results.Count - 1) \ perPage + 1
                 If pageCount > 1 Then
                     Console.Write("<p>Result pages:")
                     For n As Integer = 1 To pageCount
