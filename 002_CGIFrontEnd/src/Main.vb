@@ -1,23 +1,23 @@
 Public Class Main
-    Private _FormWith As Integer
+    Private _FormWidth As Integer
     Private _FormHeight As Integer
-    Private _GrpWith As Integer
+    Private _GrpWidth As Integer
     Private _GrpHeight As Integer
-    Private _WbrmWith As Integer
-    Private _WbrmHeight As Integer
+    Private _WbrWidth As Integer
+    Private _WbrHeight As Integer
     Private Sub Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         'select the default number of results
         cmb_NumberOfResults.SelectedIndex = 0
 
         ' The sizes at load are both the minimum size and the base for growth.
-        _FormWith = Me.Width
+        _FormWidth = Me.Width
         _FormHeight = Me.Height
 
-        _GrpWith = grp_Browser.Width
+        _GrpWidth = grp_Browser.Width
         _GrpHeight = grp_Browser.Height
 
-        _WbrmWith = wbr_Search.Width
-        _WbrmHeight = wbr_Search.Height
+        _WbrWidth = wbr_Search.Width
+        _WbrHeight = wbr_Search.Height
     End Sub
 
     'exit the application
@@ -26,7 +26,7 @@ Public Class Main
     End Sub
 
     'search
-    Private Sub btn_Seach_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Search.Click
+    Private Sub btn_Search_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btn_Search.Click
         'validation
         If txt_SeachWords.Text = "" Then
             MessageBox.Show("Must enter one or more key words to seach.", Me.Text, MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
@@ -81,13 +81,13 @@ Public Class Main
             p.StandardOutput.ReadLine()
 
             'return response
-            Dim tmp As String = p.StandardOutput.ReadToEnd()
+            Dim strResponse As String = p.StandardOutput.ReadToEnd()
 
             ' Read all output before waiting for exit. If we waited first and the engine filled
             ' the output pipe, both processes would block forever.
             p.WaitForExit()
             p.Dispose()
-            get_SearchResponse = tmp
+            get_SearchResponse = strResponse
         Catch ex As Exception
             ' Any failure, such as a missing search.cgi, shows this HTML in the browser instead of
             ' raising an error.
@@ -137,24 +137,24 @@ Public Class Main
 
     Private Sub Main_ResizeEnd(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.ResizeEnd
         'minimum size
-        If Me.Width < _FormWith Then
-            Me.Width = _FormWith
-            grp_Browser.Width = _GrpWith
-            wbr_Search.Width = _WbrmWith
+        If Me.Width < _FormWidth Then
+            Me.Width = _FormWidth
+            grp_Browser.Width = _GrpWidth
+            wbr_Search.Width = _WbrWidth
         Else
             ' If the form is 100 pixels wider than at load, the group and the browser each grow by
             ' 100 pixels.
-            grp_Browser.Width = _GrpWith + Me.Width - _FormWith
-            wbr_Search.Width = _WbrmWith + Me.Width - _FormWith
+            grp_Browser.Width = _GrpWidth + Me.Width - _FormWidth
+            wbr_Search.Width = _WbrWidth + Me.Width - _FormWidth
         End If
 
         If Me.Height < _FormHeight Then
             Me.Height = _FormHeight
             grp_Browser.Height = _GrpHeight
-            wbr_Search.Height = _WbrmHeight
+            wbr_Search.Height = _WbrHeight
         Else
             grp_Browser.Height = _GrpHeight + Me.Height - _FormHeight
-            wbr_Search.Height = _WbrmHeight + Me.Height - _FormHeight
+            wbr_Search.Height = _WbrHeight + Me.Height - _FormHeight
         End If
     End Sub
 End Class
