@@ -100,7 +100,7 @@ Public Class Main
     Private Sub wbr_Search_Navigating(ByVal sender As System.Object, ByVal e As System.Windows.Forms.WebBrowserNavigatingEventArgs) Handles wbr_Search.Navigating
 
 
-        Dim queryString As String = e.Url.Query.ToString
+        Dim queryString As String = e.Url.Query
 
         If e.Url.AbsolutePath.EndsWith("search.cgi") AndAlso queryString <> "" Then
 

@@ -44,7 +44,7 @@ Public Class Main
         strQuery = "zoom_query=" & Uri.EscapeDataString(txt_SeachWords.Text)
 
         ' CInt turns the text into a plain integer, so "20.0" is sent as "20".
-        strQuery &= "&zoom_per_page=" & CStr(CInt(cmb_NumberOfResults.Text))
+        strQuery &= "&zoom_per_page=" & CInt(cmb_NumberOfResults.Text)
 
         If rdb_AllWord.Checked = True Then
             strQuery &= "&zoom_and=1"
